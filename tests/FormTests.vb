@@ -12,6 +12,7 @@ Public Class FormTests
 
     Public Sub New()
         Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("REGSVR32_LIST", Path.Combine(dir, "registered.txt"))
         frm.Show()
     End Sub
 
@@ -36,6 +37,18 @@ Public Class FormTests
         Raise(frm, method, e)
         Return e
     End Function
+
+    Private Function Registered() As String()
+        Dim list As String = Environment.GetEnvironmentVariable("REGSVR32_LIST")
+        Return If(File.Exists(list), File.ReadAllLines(list), New String() {})
+    End Function
+
+    Private Sub AddRows(ParamArray files As String())
+        For Each f As String In files
+            frm.txtFiles.Text = f
+            frm.cmdAggiungi.PerformClick()
+        Next
+    End Sub
 
     Private Function Color(row As Integer) As Color
         Return CType(frm.grdFiles(2, row).Value, Bitmap).GetPixel(8, 8)
@@ -86,5 +99,45 @@ Public Class FormTests
         Assert.Equal(DragDropEffects.Copy, Drag("OnDragEnter", "/x/a.txt", "/x/b.Dll").Effect)
         Drag("OnDragDrop", "/x/a.dll", "/x/b.txt", "/x/c.ocx")
         Assert.Equal({"/x/a.dll", "/x/c.ocx"}, frm.grdFiles.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub J6_RegistraRunsEachTickedRow()
+        Dim good As String = NewFile("good.dll"), bad As String = NewFile("bad.dll", "text"), skipped As String = NewFile("skip.ocx")
+        AddRows(good, bad, skipped)
+        frm.grdFiles(0, 2).Value = False
+        frm.cmdRegistra.PerformClick()
+        Assert.Equal({True, False, Nothing}, frm.grdFiles.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Tag))
+        Assert.True(Color(0).G > 0 AndAlso Color(0).R = 0)
+        Assert.True(Color(1).R > 0 AndAlso Color(1).G = 0)
+        Assert.Equal(0, Color(2).A)
+        Assert.Equal({good}, Registered())
+    End Sub
+
+    <Fact>
+    Public Sub J7_EliminaUnregisters()
+        Dim good As String = NewFile("good.dll")
+        AddRows(good)
+        frm.cmdRegistra.PerformClick()
+        Assert.Equal({good}, Registered())
+        frm.cmdElimina.PerformClick()
+        Assert.Empty(Registered())
+        Assert.Equal(True, frm.grdFiles(2, 0).Tag)
+    End Sub
+
+    <Fact>
+    Public Sub J8_DoubleClickOnARowRunsRegsvr32()
+        Dim good As String = NewFile("good.dll")
+        AddRows(good)
+        ' Mono's grid never raises the event for the header, so its RowIndex -1 goes to the handler itself.
+        frm.GetType().GetMethod("grdFiles_CellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, New Object() {frm.grdFiles, New DataGridViewCellEventArgs(1, -1)})
+        Raise(frm.grdFiles, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
+        Dim waited As Integer = 0
+        While Registered().Length = 0 AndAlso waited < 100
+            Threading.Thread.Sleep(50)
+            waited += 1
+        End While
+        Assert.Equal({good}, Registered())
+        Assert.Null(frm.grdFiles(2, 0).Tag)
     End Sub
 End Class
