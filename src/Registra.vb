@@ -103,6 +103,7 @@ Public Class Registra
                     riga.Cells(2).Value = My.Resources.Failed
                     riga.Cells(2).Tag = False
                 End If
+                objProcess.Dispose()
             End If
         Next
     End Sub
@@ -121,6 +122,7 @@ Public Class Registra
                     riga.Cells(2).Value = My.Resources.Failed
                     riga.Cells(2).Tag = False
                 End If
+                objProcess.Dispose()
             End If
         Next
     End Sub
