@@ -55,7 +55,7 @@ Public Class FormTests
     End Function
 
     <Fact>
-    Public Sub J1_WindowOpensWithItsControls()
+    Public Sub WindowOpensWithItsControls()
         Assert.Equal("Registra oggetti COM", frm.Text)
         Assert.Equal("Apri", frm.cmdSfoglia.Text)
         Assert.NotNull(frm.cmdSfoglia.Image)
@@ -65,7 +65,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J2_AggiungiAddsAnExistingFileOnly()
+    Public Sub AggiungiAddsAnExistingFileOnly()
         Dim dll As String = NewFile("a.dll")
         For Each typed As String In {dll, Path.Combine(dir, "missing.dll"), ""}
             frm.txtFiles.Text = typed
@@ -79,7 +79,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J3_EnterAddsAnExistingLibraryOnly()
+    Public Sub EnterAddsAnExistingLibraryOnly()
         For Each typed As String In {NewFile("a.txt"), Path.Combine(dir, "missing.ocx")}
             frm.txtFiles.Text = typed
             Raise(frm.txtFiles, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -94,7 +94,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J4_DropTakesOnlyLibraries()
+    Public Sub DropTakesOnlyLibraries()
         Assert.Equal(DragDropEffects.None, Drag("OnDragEnter", "/x/a.txt").Effect)
         Assert.Equal(DragDropEffects.Copy, Drag("OnDragEnter", "/x/a.txt", "/x/b.Dll").Effect)
         Drag("OnDragDrop", "/x/a.dll", "/x/b.txt", "/x/c.ocx")
@@ -102,7 +102,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J6_RegistraRunsEachTickedRow()
+    Public Sub RegistraRunsEachTickedRow()
         Dim good As String = NewFile("good.dll"), bad As String = NewFile("bad.dll", "text"), skipped As String = NewFile("skip.ocx")
         AddRows(good, bad, skipped)
         frm.grdFiles(0, 2).Value = False
@@ -115,7 +115,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J7_EliminaUnregisters()
+    Public Sub EliminaUnregisters()
         Dim good As String = NewFile("good.dll")
         AddRows(good)
         frm.cmdRegistra.PerformClick()
@@ -126,7 +126,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J8_DoubleClickOnARowRunsRegsvr32()
+    Public Sub DoubleClickOnARowRunsRegsvr32()
         Dim good As String = NewFile("good.dll")
         AddRows(good)
         ' Mono's grid never raises the event for the header, so its RowIndex -1 goes to the handler itself.

@@ -24,7 +24,7 @@ Public Class RegFileTests
     End Sub
 
     <Fact>
-    Public Sub J5_XmlListGivesFullPaths()
+    Public Sub XmlListGivesFullPaths()
         WriteIni("config/Valvano", "C:\Prog\")
         Dim xml As String = Path.Combine(dir, "list.xml")
         XmlSaveToFile(New List(Of RegFile) From {New RegFile("/opt/a.dll"), New RegFile("%ECPROGRAM%\bin\b.ocx"), New RegFile("%SYSTEM%\c.dll")}, xml)
